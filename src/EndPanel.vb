@@ -22,7 +22,7 @@ Public Class EndPanel
 
 
         ' レジストリControl
-        result = RegControl.AddReg_RepairWhitelist(Me.UserInfo.MsiInfomation.ProductCode)
+        result = RegControl.AddReg_RepairWhitelist(Me.UserInfo.MsiInfomation.ProductCode) And result
 
 
         ' 「終了」ボタン使用可
