@@ -70,9 +70,6 @@ Public Class StartPanel
 
         End Using
 
-        Dim info As MsiInfo = New MsiInfo()
-
-
         ' msiInfoインスタンス作成
         If Not filePath = String.Empty Then
             ' Each successful pick replaces the earlier package info.
