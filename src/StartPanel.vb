@@ -24,8 +24,8 @@ Public Class StartPanel
     ''' <summary>インスタンス作成OK</summary>
     Public Overrides ReadOnly Property HasValue() As Boolean
         Get
-            ' Nothing converts to False, so this panel always reports False.
-            Return Nothing
+            ' 次へ is turned on by the 選択 handler, not through this property.
+            Return False
         End Get
     End Property
 
