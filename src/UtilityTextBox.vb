@@ -193,7 +193,7 @@ Public Partial Class UtilityTextBox
             End If
 
             ' Undo バッファーのクリア
-            SendMessage(MyBase.Handle, EM_EMPTYUNDOBUFFER, CType(value, Integer), 0)
+            SendMessage(MyBase.Handle, EM_EMPTYUNDOBUFFER, value, 0)
 
             ' 読み取り専用・不許可を設定する
             MyBase.ReadOnly = value
